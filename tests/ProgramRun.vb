@@ -14,10 +14,10 @@ Friend Class ProgramRun
 
     Public Sub New(Optional change As String = "")
         Directory.CreateDirectory(Folder)
-        Dim exe = GetType(Form1).Assembly.Location
-        File.Copy(exe, Path.Combine(Folder, Path.GetFileName(exe)))
+        Dim exe = Path.Combine(Folder, Path.GetFileName(GetType(Form1).Assembly.Location))
+        File.Copy(GetType(Form1).Assembly.Location, exe)
         Run("sqlite3", Database, File.ReadAllText(Path.Combine(AppContext.BaseDirectory, "7105-2021.sql")) & change)
-        Program = Process.Start("mono", """" & Path.Combine(Folder, Path.GetFileName(exe)) & """")
+        Program = Process.Start("mono", """" & exe & """")
         Window = WaitFor("^Kontrola exportu - verze z 20\.1\.2022$")
     End Sub
 
