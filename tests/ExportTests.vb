@@ -12,6 +12,8 @@ Public Class ExportTests
             Assert.Equal("Kontrola exportu - verze z 20.1.2022", form.Text)
             Assert.Equal("2021", form.Controls("ComboBox1").Text)
         End Using
+        ' Sends the window's destruction to the display, so no later test finds its labels.
+        Windows.Forms.Application.DoEvents()
     End Sub
 
     <Fact>
