@@ -36,11 +36,18 @@ Public Class Form1
         Dim strSQL As String = "SELECT * FROM Clenove"
         Dim DBAdapter As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(strSQL, CN)
         Dim dt As New DataTable
-        DBAdapter.Fill(dt)
+        ' The first step to open the export, so a missing file is reported here.
+        Try
+            DBAdapter.Fill(dt)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            Kod = 1
+            Return
+        End Try
 
         Dim Pocet As Long = 0
         ' If any field cannot be read, the rest of the sum is skipped and the weighted term is not
-        ' added. Pocet then usually stays below 11.
+        ' added, so the check fails.
         Try
             Pocet = dt.Rows(0)("Deti")
             Pocet = Pocet + dt.Rows(0)("Dorost")
@@ -50,6 +57,7 @@ Public Class Form1
             ' seniors it adds 50 + 12 + 50 + 40 = 152.
             KontrolniCislo = KontrolniCislo + 5 * dt.Rows(0)("Deti") + 3 * dt.Rows(0)("Dorost") + dt.Rows(0)("Dospeli") + 2 * dt.Rows(0)("Duchodci")
         Catch ex As Exception
+            Kod = 1
         End Try
 
         ' This only warns. Kod is not set, so the run continues.
@@ -58,17 +66,27 @@ Public Class Form1
         End If
 
         ' Only the first row of Clenove is read.
-        If dt.Rows(0)("Rok") <> ComboBox1.Text Then
+        Try
+            If dt.Rows(0)("Rok") <> ComboBox1.Text Then
+                MsgBox("Zjištěn nesoulad mezi zapsaným rokem v databázi a rokem, který máte nastaven na formuláři kontrolního prográmku! - Prosím, opravte to!")
+                Kod = 1
+            End If
+        Catch ex As Exception
             MsgBox("Zjištěn nesoulad mezi zapsaným rokem v databázi a rokem, který máte nastaven na formuláři kontrolního prográmku! - Prosím, opravte to!")
             Kod = 1
-        End If
+        End Try
 
         ' The export date must fall in the selected year or the next one. For 2021, both 2021 and
         ' 2022 are accepted.
-        If CDate(dt.Rows(0)("Datum")).Year < ComboBox1.Text Or CDate(dt.Rows(0)("Datum")).Year > CInt(ComboBox1.Text) + 1 Then
+        Try
+            If CDate(dt.Rows(0)("Datum")).Year < ComboBox1.Text Or CDate(dt.Rows(0)("Datum")).Year > CInt(ComboBox1.Text) + 1 Then
+                MsgBox("Neakceptovatelný údaj v poli Datum v záznamu v Tabulce Clenove. Je třeba zadat datum exportu! - Prosím, opravte to!")
+                Kod = 1
+            End If
+        Catch ex As Exception
             MsgBox("Neakceptovatelný údaj v poli Datum v záznamu v Tabulce Clenove. Je třeba zadat datum exportu! - Prosím, opravte to!")
             Kod = 1
-        End If
+        End Try
     End Sub
 
     Private Sub TestKontrolyRS()

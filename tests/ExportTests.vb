@@ -69,8 +69,18 @@ Public Class ExportTests
     <InlineData("UPDATE Clenove SET Rok = 2020;")>
     <InlineData("UPDATE Clenove SET Datum = '2023-01-01';")>
     <InlineData("UPDATE Clenove SET Datum = '2020-12-31';")>
+    <InlineData("DELETE FROM Clenove;")>
+    <InlineData("UPDATE Clenove SET Datum = NULL;")>
     Public Sub MembersFaultEndsTheProgram(change As String)
         AssertFault(change, String.Join("|", Failed, Ready, Ready))
+    End Sub
+
+    <Fact>
+    Public Sub MissingExportEndsTheProgram()
+        Using run As New ProgramRun()
+            Assert.Equal(String.Join("|", Failed, Ready, Ready), run.Check("7106"))
+            Assert.True(run.Program.HasExited)
+        End Using
     End Sub
 
     <Theory>
