@@ -57,9 +57,9 @@ Public Class ExportTests
     End Sub
 
     ''' <summary>A fault ends the program at its own step, with nothing stamped.</summary>
-    Private Shared Sub AssertFault(change As String, labels As String)
+    Private Shared Sub AssertFault(change As String, labels As String, Optional club As String = "7105")
         Using run As New ProgramRun(change)
-            Assert.Equal(labels, run.Check("7105"))
+            Assert.Equal(labels, run.Check(club))
             Assert.True(run.Program.HasExited)
             Assert.Equal("0", run.Sql("SELECT COUNT(*) FROM Identifikace"))
         End Using
@@ -77,10 +77,7 @@ Public Class ExportTests
 
     <Fact>
     Public Sub MissingExportEndsTheProgram()
-        Using run As New ProgramRun()
-            Assert.Equal(String.Join("|", Failed, Ready, Ready), run.Check("7106"))
-            Assert.True(run.Program.HasExited)
-        End Using
+        AssertFault("", String.Join("|", Failed, Ready, Ready), "7106")
     End Sub
 
     <Theory>
