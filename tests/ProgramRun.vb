@@ -30,7 +30,7 @@ Friend Class ProgramRun
         XDo($"mousemove --window {Window} 141 63 click 1")
         Dim labels = "", answered = "", quiet = Stopwatch.StartNew()
         Do Until Program.HasExited OrElse quiet.Elapsed.TotalSeconds > 4
-            Dim ok = XDo("search --name ^OK$").Trim()
+            Dim ok = XDo("search --onlyvisible --name ^OK$").Trim()
             If ok <> "" AndAlso ok <> answered Then
                 Dim names = XDo("search --name ""^(Hotovo - OK!|Zji.*chyba!|p.*raveno\.\.\.)$"" getwindowname %@").Trim().Split(ChrW(10))
                 Array.Sort(names, StringComparer.Ordinal)
@@ -51,7 +51,7 @@ Friend Class ProgramRun
 
     Public Function WaitFor(name As String) As String
         For i = 1 To 100
-            Dim id = XDo($"search --name ""{name}""").Trim()
+            Dim id = XDo($"search --onlyvisible --name ""{name}""").Trim()
             If id <> "" Then Return id
             Threading.Thread.Sleep(200)
         Next
