@@ -29,9 +29,9 @@ Public Class Form1
         'kontrolni cisla bude nasobena 5,3,1,2 - pro deti, dorost, dospele, duchodce
 
         Dim CN As New OleDb.OleDbConnection
-        Dim ProviderN As String = "PROVIDER=Microsoft.Jet.OLEDB.4.0;"
-        Dim DataFileN As String = "Data Source = " & AdresaDatabaze
-        CN.ConnectionString = ProviderN & DataFileN
+        Dim Provider As String = "PROVIDER=Microsoft.Jet.OLEDB.4.0;"
+        Dim DataFile As String = "Data Source = " & AdresaDatabaze
+        CN.ConnectionString = Provider & DataFile
 
         Dim strSQL As String = "SELECT * FROM Clenove"
         Dim DBAdapter As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(strSQL, CN)
